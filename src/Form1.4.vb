@@ -1,8 +1,6 @@
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Public Const EOLT_TEST_RESPONSE = 17
-
     Private Function ReadParameterList() As Boolean
         WriteDM14Message("13", "0", "0", 1, EOLT_TEST_RESPONSE)
 
@@ -284,7 +282,7 @@ Partial Public Class Form1
         spnlist(spn, 4) = Mid(dataspn(spn, 0), 15, 2)
         spnlist(spn, 5) = Mid(dataspn(spn, 1), 3, 2)
         spnlist(spn, 6) = 65535
-        spnlist(spn, 7) = Mid(dataspn(spn, 2), 7, 4) + Mid(dataspn(spn, 2), 3, 4)
+        spnlist(spn, 7) = Mid(dataspn(spn, 1), 13, 4) + Mid(dataspn(spn, 2), 3, 4)
         spnlist(spn, 8) = Mid(dataspn(spn, 2), 7, 8)
         spnlist(spn, 9) = Mid(dataspn(spn, 2), 15, 2) + Mid(dataspn(spn, 3), 3, 6)
         spnlist(spn, 10) = Mid(dataspn(spn, 3), 9, 8)
@@ -364,6 +362,15 @@ Partial Public Class Form1
             spn = cmb_SPN.SelectedIndex
         End If
         Dim data(2) As Object
+        ' Temporarily remove the handlers that store these fields into the record
+        RemoveHandler cmb_Source.SelectedIndexChanged, AddressOf cmb_Source_SelectedIndexChanged
+        RemoveHandler nud_PGN.ValueChanged, AddressOf nud_PGN_ValueChanged
+        RemoveHandler nud_StartBit.ValueChanged, AddressOf nud_StartBit_ValueChanged
+        RemoveHandler nud_Length.ValueChanged, AddressOf nud_Length_ValueChanged
+        RemoveHandler cmb_RoundOff.SelectedIndexChanged, AddressOf cmb_RoundOff_SelectedIndexChanged
+        RemoveHandler txt_Name.TextChanged, AddressOf txt_Name_TextChanged
+        RemoveHandler cmb_UnitType.SelectedIndexChanged, AddressOf cmb_UnitType_SelectedIndexChanged
+        RemoveHandler txt_Units.TextChanged, AddressOf txt_Units_TextChanged
         datain = (spnlist(spn, 0))
 
         ' An empty or out-of-range source falls back to index 0, because setting SelectedIndex
@@ -495,6 +502,15 @@ Partial Public Class Form1
         Catch ex As Exception
             MessageBox.Show("Invalid information, Please verify connection and try again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
+        ' restore them
+        AddHandler cmb_Source.SelectedIndexChanged, AddressOf cmb_Source_SelectedIndexChanged
+        AddHandler nud_PGN.ValueChanged, AddressOf nud_PGN_ValueChanged
+        AddHandler nud_StartBit.ValueChanged, AddressOf nud_StartBit_ValueChanged
+        AddHandler nud_Length.ValueChanged, AddressOf nud_Length_ValueChanged
+        AddHandler cmb_RoundOff.SelectedIndexChanged, AddressOf cmb_RoundOff_SelectedIndexChanged
+        AddHandler txt_Name.TextChanged, AddressOf txt_Name_TextChanged
+        AddHandler cmb_UnitType.SelectedIndexChanged, AddressOf cmb_UnitType_SelectedIndexChanged
+        AddHandler txt_Units.TextChanged, AddressOf txt_Units_TextChanged
     End Sub
     ''' <summary>
     ''' Clamps before assigning, because NumericUpDown.Value throws when set outside Minimum to

@@ -415,10 +415,10 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub Readxml()
+    Private Sub Readxml(sFile As String)
         Dim doc As New Xml.XmlDocument()
         Dim node As Xml.XmlNode
-        doc.Load("C:\temp\galvoRio.xml")
+        doc.Load(sFile)
         Dim str As String = ""
         Dim name As String
         Dim i, j As Integer
@@ -436,9 +436,9 @@ Partial Public Class Form1
 
         Next
         Dim m, l As Integer
-        m = 20
+        m = 22
         l = 0
-        ' Occurrences 12 to 15 of p0 to p4 fill rows 0 to 3, columns 20 to 24.
+        ' Occurrences 12 to 15 of p0 to p4 fill rows 0 to 3, columns 22 to 26.
         For j = 12 To 15
             For i = 0 To 4
                 name = "p" & i.ToString
@@ -450,9 +450,13 @@ Partial Public Class Form1
                 m += 1
             Next
             l += 1
-            m = 20
+            m = 22
 
         Next
+        For j = 0 To 11
+            SetLEDRows(j, {doc.GetElementsByTagName("l0").Item(j).InnerText, doc.GetElementsByTagName("l1").Item(j).InnerText})
+        Next
+        SPNParameterList.SPNFlags = Convert.ToUInt16(doc.GetElementsByTagName("spnflags").Item(0).InnerText, 16)
         memloaded = True
 
         If cmb_SPN.Items.Count > 1 Then

@@ -96,14 +96,16 @@ Public Class EvteRa
     End Function
 
     Private Function InitializeInterface(ByVal deviceAddress As String, ByVal Baudratesetting As Integer) As Boolean
-        ' Other PCAN settings, including the default 0, keep 250 kbit/s; the serial path gets the
-        ' value unchanged.
+        ' Other PCAN settings than 125, 250 and 500, including the default 0, keep 250 kbit/s; the
+        ' serial path gets the value unchanged.
         Dim btr As Peak.Can.Basic.TPCANBaudrate = Peak.Can.Basic.TPCANBaudrate.PCAN_BAUD_250K
         Select Case m_ProtocolInterface
             Case ProtocolInterface.None
                 Return False
             Case ProtocolInterface.PCAN
-                If Baudratesetting = 250 Then
+                If Baudratesetting = 125 Then
+                    btr = Peak.Can.Basic.TPCANBaudrate.PCAN_BAUD_125K
+                ElseIf Baudratesetting = 250 Then
                     btr = Peak.Can.Basic.TPCANBaudrate.PCAN_BAUD_250K
                 ElseIf Baudratesetting = 500 Then
                     btr = Peak.Can.Basic.TPCANBaudrate.PCAN_BAUD_500K

@@ -1,0 +1,13 @@
+''' <summary>
+''' A NumericUpDown that shows as many decimals as its value holds, so 0.05 reads 0.05 while
+''' DecimalPlaces is 0 in the designer.
+''' </summary>
+Public Class ExNumericUpDown
+    Inherits NumericUpDown
+
+    Protected Overrides Sub OnValueChanged(e As EventArgs)
+        ' The scale of a Decimal sits in bits 16 to 23 of its flags word.
+        DecimalPlaces = (Decimal.GetBits(Value)(3) >> 16) And &HFF
+        MyBase.OnValueChanged(e)
+    End Sub
+End Class

@@ -1,0 +1,80 @@
+Imports System.Reflection
+Imports System.Threading
+
+<Assembly: Apartment(ApartmentState.STA)>
+
+''' <summary>
+''' Drives Form1 as a user does: the window shown, its controls used and its dialogs answered. Each
+''' test ends with the adapter's channel closed and the stand-in gauge back on the bus.
+''' </summary>
+Public MustInherit Class Driver
+    Protected f As Form1
+
+    <SetUp>
+    Public Sub OpenWindow()
+        PCANBasic.Gauge.OnBus = True
+        PCANBasic.Gauge.WriteProtected = False
+        f = New Form1
+        f.Show()
+        Application.DoEvents()
+    End Sub
+
+    <TearDown>
+    Public Sub CloseWindow()
+        f.Close()
+        f.Dispose()
+        PCANBasic.Uninitialize(PcanAddress.Calibration)
+    End Sub
+
+    Protected Function Find(Of T As Control)(name As String) As T
+        Return CType(f.Controls.Find(name, True)(0), T)
+    End Function
+
+    ''' <summary>
+    ''' Runs click, answering the dialog it opens with answer.
+    ''' </summary>
+    Protected Shared Sub WithDialog(click As Action, answer As Action(Of Form))
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim dialog As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Modal)
+                                   If dialog Is Nothing Then Return
+                                   timer.Stop()
+                                   answer(dialog)
+                               End Sub
+        timer.Start()
+        Try
+            click()
+        Finally
+            timer.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Runs click, picking sFile in the file dialog it opens.
+    ''' </summary>
+    Protected Shared Sub WithFile(dialog As FileDialog, sFile As String, click As Action)
+        dialog.FileName = sFile
+        WithDialog(click, Sub(d) CType(d.AcceptButton, Button).PerformClick())
+    End Sub
+
+    ''' <summary>
+    ''' Runs click and returns the text of the message box it shows, closing it.
+    ''' </summary>
+    Protected Shared Function MessageOf(click As Action) As String
+        Dim sText As String = Nothing
+        WithDialog(click, Sub(d)
+                              sText = CStr(d.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d))
+                              d.Close()
+                          End Sub)
+        Return sText
+    End Function
+
+    Protected Sub Connect()
+        f.ts_btn_Initialize.PerformClick()
+        Assert.AreEqual("Connected", f.ts_lbl_Connected.Text, f.lblInfo.Text)
+    End Sub
+
+    Protected Shared Function TempFile(sExtension As String) As String
+        Return Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & sExtension)
+    End Function
+End Class
