@@ -9,9 +9,26 @@ Imports System.Threading
 ''' </summary>
 Public MustInherit Class Driver
     Protected f As Form1
+    ''' <summary>
+    ''' Closes a dialog that nothing answers, so that a test fails instead of waiting forever.
+    ''' </summary>
+    Private watchdog As System.Windows.Forms.Timer
+    Private stray As Form
+    Private sStrayText As String
 
     <SetUp>
     Public Sub OpenWindow()
+        sStrayText = Nothing
+        watchdog = New System.Windows.Forms.Timer With {.Interval = 5000}
+        AddHandler watchdog.Tick, Sub()
+                                      Dim dialog As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Modal)
+                                      If dialog IsNot Nothing AndAlso dialog Is stray Then
+                                          sStrayText = dialog.Text
+                                          dialog.Close()
+                                      End If
+                                      stray = dialog
+                                  End Sub
+        watchdog.Start()
         PCANBasic.Gauge.OnBus = True
         PCANBasic.Gauge.WriteProtected = False
         f = New Form1
@@ -24,6 +41,8 @@ Public MustInherit Class Driver
         f.Close()
         f.Dispose()
         PCANBasic.Uninitialize(PcanAddress.Calibration)
+        watchdog.Dispose()
+        Assert.IsNull(sStrayText, "a dialog was left open")
     End Sub
 
     Protected Function Find(Of T As Control)(name As String) As T
@@ -31,13 +50,18 @@ Public MustInherit Class Driver
     End Function
 
     ''' <summary>
-    ''' Runs click, answering the dialog it opens with answer.
+    ''' Runs click, answering the dialog it opens with answer once the dialog has stood for a tick
+    ''' (Mono's file dialog ignores its buttons while it is still filling its list).
     ''' </summary>
     Protected Shared Sub WithDialog(click As Action, answer As Action(Of Form))
-        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 200}
+        Dim seen As Form = Nothing
         AddHandler timer.Tick, Sub()
                                    Dim dialog As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Modal)
-                                   If dialog Is Nothing Then Return
+                                   If dialog Is Nothing OrElse dialog IsNot seen Then
+                                       seen = dialog
+                                       Return
+                                   End If
                                    timer.Stop()
                                    answer(dialog)
                                End Sub
@@ -53,7 +77,8 @@ Public MustInherit Class Driver
     ''' Runs click, picking sFile in the file dialog it opens.
     ''' </summary>
     Protected Shared Sub WithFile(dialog As FileDialog, sFile As String, click As Action)
-        dialog.FileName = sFile
+        dialog.InitialDirectory = Path.GetDirectoryName(sFile)
+        dialog.FileName = Path.GetFileName(sFile)
         WithDialog(click, Sub(d) CType(d.AcceptButton, Button).PerformClick())
     End Sub
 
