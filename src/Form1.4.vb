@@ -97,7 +97,7 @@ Partial Public Class Form1
                 Return False
             End If
 
-            WriteDM16Message(7, WriteDataBuffer, EOLT_TEST_RESPONSE)
+            If Not WriteDM16Message(7, WriteDataBuffer, EOLT_TEST_RESPONSE) Then Return False
 
 
             Threading.Thread.Sleep(5)
@@ -137,7 +137,7 @@ Partial Public Class Form1
                 ' Entries hold the raw replies stored by ReadSplash. The two leading characters
                 ' are dropped and the next fourteen, seven bytes, are sent.
                 WriteDataBuffer = Strings.Mid(datasplash(n), 3, 14).ToLower
-                WriteDM16Message(7, WriteDataBuffer, EOLT_TEST_RESPONSE)
+                If Not WriteDM16Message(7, WriteDataBuffer, EOLT_TEST_RESPONSE) Then Return False
                 Threading.Thread.Sleep(5)
                 ' Advances the address in a1/a2 by the seven bytes just written, matching the step
                 ' in ReadSplash.

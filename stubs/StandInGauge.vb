@@ -69,7 +69,7 @@ Public Class StandInGauge
         If Not OnBus OrElse (da <> Address AndAlso da <> &HFF) Then Return answers
         Select Case pf
             Case DM14
-                Dim area As Byte = data(5), addr As Integer = data(2) Or (data(3) << 8)
+                Dim area As Byte = data(5), addr As Integer = data(2) Or (CInt(data(3)) << 8)
                 Dim known As Boolean = (data(1) = READ_COMMAND OrElse (data(1) = WRITE_COMMAND AndAlso area <> 0)) AndAlso
                     Memory.ContainsKey(area) AndAlso addr + 7 <= Memory(area).Length
                 If Not known Then

@@ -50,20 +50,24 @@ Public MustInherit Class Driver
     End Function
 
     ''' <summary>
-    ''' Runs click, answering the dialog it opens with answer once the dialog has stood for a tick
-    ''' (Mono's file dialog ignores its buttons while it is still filling its list).
+    ''' Runs click, answering the dialog it opens with answer once the dialog has stood for a tick,
+    ''' and again while it stays open (Mono's file dialog ignores its buttons while it fills its
+    ''' list).
     ''' </summary>
     Protected Shared Sub WithDialog(click As Action, answer As Action(Of Form))
         Dim timer As New System.Windows.Forms.Timer With {.Interval = 200}
-        Dim seen As Form = Nothing
+        Dim seen As Form = Nothing, answered As Form = Nothing
         AddHandler timer.Tick, Sub()
-                                   Dim dialog As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Modal)
-                                   If dialog Is Nothing OrElse dialog IsNot seen Then
-                                       seen = dialog
+                                   If answered IsNot Nothing Then
+                                       If answered.Visible Then answer(answered) Else timer.Stop()
                                        Return
                                    End If
-                                   timer.Stop()
-                                   answer(dialog)
+                                   Dim dialog As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Modal)
+                                   If dialog IsNot Nothing AndAlso dialog Is seen Then
+                                       answered = dialog
+                                       answer(dialog)
+                                   End If
+                                   seen = dialog
                                End Sub
         timer.Start()
         Try
@@ -98,6 +102,21 @@ Public MustInherit Class Driver
         f.ts_btn_Initialize.PerformClick()
         Assert.AreEqual("Connected", f.ts_lbl_Connected.Text, f.lblInfo.Text)
     End Sub
+
+    ''' <summary>
+    ''' A square picture file, black on its left column and its diagonal, white elsewhere.
+    ''' </summary>
+    Protected Shared Function Picture(iSize As Integer) As String
+        Dim bmp As New Bitmap(iSize, iSize)
+        For x = 0 To iSize - 1
+            For y = 0 To iSize - 1
+                bmp.SetPixel(x, y, If(x = y OrElse x = 0, Color.Black, Color.White))
+            Next
+        Next
+        Dim sFile As String = TempFile(".png")
+        bmp.Save(sFile, Imaging.ImageFormat.Png)
+        Return sFile
+    End Function
 
     Protected Shared Function TempFile(sExtension As String) As String
         Return Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & sExtension)

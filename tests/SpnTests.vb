@@ -67,18 +67,6 @@ Public Class SpnTests
         Assert.AreEqual("0FFB", doc.GetElementsByTagName("spnflags")(0).InnerText)
     End Sub
 
-    Private Function Picture(iSize As Integer) As String
-        Dim bmp As New Bitmap(iSize, iSize)
-        For x = 0 To iSize - 1
-            For y = 0 To iSize - 1
-                bmp.SetPixel(x, y, If(x = y OrElse x = 0, Color.Black, Color.White))
-            Next
-        Next
-        Dim sFile As String = TempFile(".png")
-        bmp.Save(sFile, Imaging.ImageFormat.Png)
-        Return sFile
-    End Function
-
     <Test>
     Public Sub ALoadedIconStaysWithItsSpnAndIsExported()
         f.cmb_SPN.SelectedIndex = 3
