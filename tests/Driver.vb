@@ -38,6 +38,7 @@ Public MustInherit Class Driver
 
     <TearDown>
     Public Sub CloseWindow()
+        If f.ts_btn_Release.Enabled Then f.ts_btn_Release.PerformClick()
         f.Close()
         f.Dispose()
         PCANBasic.Uninitialize(PcanAddress.Calibration)
@@ -50,22 +51,22 @@ Public MustInherit Class Driver
     End Function
 
     ''' <summary>
-    ''' Runs click, answering the dialog it opens with answer once the dialog has stood for a tick,
-    ''' and again while it stays open (Mono's file dialog ignores its buttons while it fills its
-    ''' list).
+    ''' Runs click, answering with answer each dialog it opens once the dialog has stood for a
+    ''' tick, and again while it stays (Mono's file dialog ignores its buttons while it fills its
+    ''' list). What answer throws is thrown after click returns, not into the message loop.
     ''' </summary>
     Protected Shared Sub WithDialog(click As Action, answer As Action(Of Form))
-        Dim timer As New System.Windows.Forms.Timer With {.Interval = 200}
-        Dim seen As Form = Nothing, answered As Form = Nothing
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 300}
+        Dim seen As Form = Nothing
+        Dim failure As Exception = Nothing
         AddHandler timer.Tick, Sub()
-                                   If answered IsNot Nothing Then
-                                       If answered.Visible Then answer(answered) Else timer.Stop()
-                                       Return
-                                   End If
-                                   Dim dialog As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.Modal)
+                                   Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal AndAlso x.Visible)
                                    If dialog IsNot Nothing AndAlso dialog Is seen Then
-                                       answered = dialog
-                                       answer(dialog)
+                                       Try
+                                           answer(dialog)
+                                       Catch ex As Exception
+                                           failure = ex
+                                       End Try
                                    End If
                                    seen = dialog
                                End Sub
@@ -75,10 +76,11 @@ Public MustInherit Class Driver
         Finally
             timer.Dispose()
         End Try
+        If failure IsNot Nothing Then Throw failure
     End Sub
 
     ''' <summary>
-    ''' Runs click, picking sFile in the file dialog it opens.
+    ''' Runs click, picking sFile in the file dialog it opens: the dialog's folder, and the name typed.
     ''' </summary>
     Protected Shared Sub WithFile(dialog As FileDialog, sFile As String, click As Action)
         dialog.InitialDirectory = Path.GetDirectoryName(sFile)
@@ -87,13 +89,19 @@ Public MustInherit Class Driver
     End Sub
 
     ''' <summary>
-    ''' Runs click and returns the text of the message box it shows, closing it.
+    ''' Runs click and returns the text of the message box it shows, closing it; a file dialog
+    ''' before it is accepted as it stands.
     ''' </summary>
     Protected Shared Function MessageOf(click As Action) As String
         Dim sText As String = Nothing
         WithDialog(click, Sub(d)
-                              sText = CStr(d.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d))
-                              d.Close()
+                              Dim text As FieldInfo = d.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                              If text Is Nothing Then
+                                  CType(d.AcceptButton, Button).PerformClick()
+                              Else
+                                  sText = CStr(text.GetValue(d))
+                                  d.Close()
+                              End If
                           End Sub)
         Return sText
     End Function
@@ -118,7 +126,11 @@ Public MustInherit Class Driver
         Return sFile
     End Function
 
+    ''' <summary>
+    ''' A new file name in a folder of the tests' own, which the file dialogs list quickly.
+    ''' </summary>
     Protected Shared Function TempFile(sExtension As String) As String
-        Return Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & sExtension)
+        Dim sFolder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "galvoRio.Tests")).FullName
+        Return Path.Combine(sFolder, Guid.NewGuid().ToString("N").Substring(0, 8) & sExtension)
     End Function
 End Class

@@ -88,8 +88,10 @@ Public Class SpnTests
 
     <Test>
     Public Sub AnIconOver24PixelsIsRefused()
-        f.OpenFileDialogImage.FileName = Picture(32)
-        Dim sMessage As String = MessageOf(Sub() WithDialog(Sub() f.btn_LoadImage.PerformClick(), Sub(d) CType(d.AcceptButton, Button).PerformClick()))
+        Dim sFile As String = Picture(32)
+        f.OpenFileDialogImage.InitialDirectory = Path.GetDirectoryName(sFile)
+        f.OpenFileDialogImage.FileName = Path.GetFileName(sFile)
+        Dim sMessage As String = MessageOf(Sub() f.btn_LoadImage.PerformClick())
         Assert.AreEqual("Image Resolution supported up to 24x24 Pixels", sMessage)
     End Sub
 End Class
