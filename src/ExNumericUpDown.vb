@@ -10,4 +10,10 @@ Public Class ExNumericUpDown
         DecimalPlaces = (Decimal.GetBits(Value)(3) >> 16) And &HFF
         MyBase.OnValueChanged(e)
     End Sub
+
+    Protected Overrides Sub UpdateEditText()
+        MyBase.UpdateEditText()
+        ' Mono clears ChangingText only when the text it writes differs, so the next keystroke was not taken as an edit.
+        ChangingText = False
+    End Sub
 End Class

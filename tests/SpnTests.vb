@@ -94,4 +94,15 @@ Public Class SpnTests
         Dim sMessage As String = MessageOf(Sub() f.btn_LoadImage.PerformClick())
         Assert.AreEqual("Image Resolution supported up to 24x24 Pixels", sMessage)
     End Sub
+
+    <Test>
+    Public Sub AOneKeyEditIsStoredInTheSelectedSpn()
+        f.cmb_SPN.SelectedIndex = 1
+        f.nud_StartBit.Focus()
+        f.nud_StartBit.Controls.OfType(Of TextBox)().First().Text = "8"
+        f.nud_Length.Focus()
+        f.cmb_SPN.SelectedIndex = 0
+        f.cmb_SPN.SelectedIndex = 1
+        Assert.AreEqual(8, f.nud_StartBit.Value)
+    End Sub
 End Class
