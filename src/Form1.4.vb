@@ -111,9 +111,6 @@ Partial Public Class Form1
 
     Private Function WriteSplash() As Boolean
         Try
-            Dim WriteDataBuffer As String
-            Dim I As Byte = 0
-
             WriteText("Writing Splash:  Please Wait", True)
             Threading.Thread.Sleep(1000)
 
@@ -123,21 +120,9 @@ Partial Public Class Form1
             ' The last three entries of datasplash are never sent. With fewer than four entries
             ' the loop does not run and the function returns True.
             For n = 0 To datasplash.Length - 4
-                WriteDataBuffer = String.Empty
-                I = 0
-                Do
-                    WriteDM14Message("15", a2, a1, 3, EOLT_TEST_RESPONSE)
-                    I += 1
-                Loop Until (Convert.ToUInt64(returndatabuffer, 16) <> 0) Or (I = 6)
-                If (I = 6) Then
-                    Return False
-                End If
-                WriteDataBuffer = datasplash(n)
-
                 ' Entries hold the raw replies stored by ReadSplash. The two leading characters
                 ' are dropped and the next fourteen, seven bytes, are sent.
-                WriteDataBuffer = Strings.Mid(datasplash(n), 3, 14).ToLower
-                If Not WriteDM16Message(7, WriteDataBuffer, EOLT_TEST_RESPONSE) Then Return False
+                If Not TransferRow(True, a2, a1, 3, datasplash(n)) Then Return False
                 Threading.Thread.Sleep(5)
                 ' Advances the address in a1/a2 by the seven bytes just written, matching the step
                 ' in ReadSplash.

@@ -110,7 +110,7 @@ Partial Public Class Form1
         For n = 0 To 11
             spnaddr(n)
             For r = 0 To 19
-                If Not TransferRow(bWrite, a2, a1, dataspn(n, r)) Then Return "record of SPN " & (n + 1)
+                If Not TransferRow(bWrite, a2, a1, SPN_AREA, dataspn(n, r)) Then Return "record of SPN " & (n + 1)
                 nadd(7)
             Next
             tstProgressBar.Value = n + 1
@@ -118,7 +118,7 @@ Partial Public Class Form1
         For input = 1 To 4
             ANALOG_TABLE()
             For r = 22 To 26
-                If Not TransferRow(bWrite, a4, a3, dataspn(input - 1, r)) Then Return "analog table of INPUT " & input
+                If Not TransferRow(bWrite, a4, a3, SPN_AREA, dataspn(input - 1, r)) Then Return "analog table of INPUT " & input
                 nadd1(7)
             Next
         Next
@@ -126,7 +126,7 @@ Partial Public Class Form1
             Dim sRows() As String = LEDRows(n)
             MoveAdresstoLEDPos(n)
             For r = 0 To 1
-                If Not TransferRow(bWrite, a2, a1, sRows(r)) Then Return "warning lights of SPN " & (n + 1)
+                If Not TransferRow(bWrite, a2, a1, SPN_AREA, sRows(r)) Then Return "warning lights of SPN " & (n + 1)
                 nadd(7)
             Next
             If Not bWrite Then SetLEDRows(n, sRows)
@@ -136,20 +136,20 @@ Partial Public Class Form1
     End Function
 
     ''' <summary>
-    ''' Reads one row of the SPN area at sLow/sHigh into sRow, or writes sRow there.
+    ''' Reads one row of memory area iArea at sLow/sHigh into sRow, or writes sRow there.
     ''' </summary>
-    Private Function TransferRow(bWrite As Boolean, sLow As String, sHigh As String, ByRef sRow As String) As Boolean
+    Private Function TransferRow(bWrite As Boolean, sLow As String, sHigh As String, iArea As Integer, ByRef sRow As String) As Boolean
         returndatabuffer = Nothing
         If Not bWrite Then
-            WriteDM14Message("13", sLow, sHigh, SPN_AREA, EOLT_TEST_RESPONSE)
+            WriteDM14Message("13", sLow, sHigh, iArea, EOLT_TEST_RESPONSE)
             If returndatabuffer Is Nothing Then Return False
             sRow = returndatabuffer
             Return True
         End If
-        ' As in WriteSplash: the write request is repeated until the gauge answers it.
+        ' As in WriteParameterList: the write request is repeated until the gauge answers it.
         Dim I As Byte = 0
         Do
-            WriteDM14Message("15", sLow, sHigh, SPN_AREA, EOLT_TEST_RESPONSE)
+            WriteDM14Message("15", sLow, sHigh, iArea, EOLT_TEST_RESPONSE)
             I += 1
         Loop Until (Convert.ToUInt64(returndatabuffer, 16) <> 0) Or (I = 6)
         Return I < 6 AndAlso WriteDM16Message(7, Mid(sRow, 3, 14), EOLT_TEST_RESPONSE)
