@@ -356,6 +356,11 @@ Partial Public Class Form1
         RemoveHandler txt_Name.TextChanged, AddressOf txt_Name_TextChanged
         RemoveHandler cmb_UnitType.SelectedIndexChanged, AddressOf cmb_UnitType_SelectedIndexChanged
         RemoveHandler txt_Units.TextChanged, AddressOf txt_Units_TextChanged
+        RemoveHandler nud_SA.ValueChanged, AddressOf nud_SA_ValueChanged
+        RemoveHandler nud_BgMin.ValueChanged, AddressOf nud_BgMin_ValueChanged
+        RemoveHandler nud_BgMax.ValueChanged, AddressOf nud_BgMax_ValueChanged
+        RemoveHandler nud_Factor.ValueChanged, AddressOf nud_Factor_ValueChanged
+        RemoveHandler nud_Offset.ValueChanged, AddressOf nud_Offset_ValueChanged
         datain = (spnlist(spn, 0))
 
         ' An empty or out-of-range source falls back to index 0, because setting SelectedIndex
@@ -394,37 +399,20 @@ Partial Public Class Form1
             data1 = data1 And &H1
             chb_Requested.Checked = (data1 > 0)
 
-            ' Temporarily remove ValueChange event handlers
-            RemoveHandler nud_SA.ValueChanged, AddressOf nud_SA_ValueChanged
             TestRange(nud_SA, Convert.ToInt32(spnlist(spn, 5), 16))
 
-            ' Temporarily remove ValueChange event handlers
-            RemoveHandler nud_BgMin.ValueChanged, AddressOf nud_BgMin_ValueChanged
             TestRange(nud_BgMin, ConvertHexTofloat(spnlist(spn, 7)))
             nud_BgMin.Refresh()
 
 
-            ' Temporarily remove ValueChange event handlers
-            RemoveHandler nud_BgMax.ValueChanged, AddressOf nud_BgMax_ValueChanged
             TestRange(nud_BgMax, ConvertHexTofloat(spnlist(spn, 8)))
             nud_BgMax.Refresh()
 
-            ' Temporarily remove ValueChange event handlers
-            RemoveHandler nud_Factor.ValueChanged, AddressOf nud_Factor_ValueChanged
             TestRange(nud_Factor, ConvertHexTofloat(spnlist(spn, 9)))
             nud_Factor.Refresh()
 
-            ' Temporarily remove ValueChange event handlers
-            RemoveHandler nud_Offset.ValueChanged, AddressOf nud_Offset_ValueChanged
             TestRange(nud_Offset, ConvertHexTofloat(spnlist(spn, 10)))
             nud_Offset.Refresh()
-
-            ' restore ValueChange event handlers
-            AddHandler nud_SA.ValueChanged, AddressOf nud_SA_ValueChanged
-            AddHandler nud_BgMin.ValueChanged, AddressOf nud_BgMin_ValueChanged
-            AddHandler nud_BgMax.ValueChanged, AddressOf nud_BgMax_ValueChanged
-            AddHandler nud_Factor.ValueChanged, AddressOf nud_Factor_ValueChanged
-            AddHandler nud_Offset.ValueChanged, AddressOf nud_Offset_ValueChanged
 
             Dim round As Decimal = ConvertHexTofloat(spnlist(spn, 11))
 
@@ -496,6 +484,11 @@ Partial Public Class Form1
         AddHandler txt_Name.TextChanged, AddressOf txt_Name_TextChanged
         AddHandler cmb_UnitType.SelectedIndexChanged, AddressOf cmb_UnitType_SelectedIndexChanged
         AddHandler txt_Units.TextChanged, AddressOf txt_Units_TextChanged
+        AddHandler nud_SA.ValueChanged, AddressOf nud_SA_ValueChanged
+        AddHandler nud_BgMin.ValueChanged, AddressOf nud_BgMin_ValueChanged
+        AddHandler nud_BgMax.ValueChanged, AddressOf nud_BgMax_ValueChanged
+        AddHandler nud_Factor.ValueChanged, AddressOf nud_Factor_ValueChanged
+        AddHandler nud_Offset.ValueChanged, AddressOf nud_Offset_ValueChanged
     End Sub
     ''' <summary>
     ''' Clamps before assigning, because NumericUpDown.Value throws when set outside Minimum to

@@ -27,17 +27,21 @@ Partial Public Class Form1
 
         ' Each table entry is two hex byte strings stored low byte first, so the high byte (odd
         ' column) goes in front. Example: columns "34" and "12" give "1234", which is 4660.
-        nud_Table0.Value = Convert.ToInt32(data(index, 1) + data(index, 0), 16)
-        nud_Table1.Value = Convert.ToInt32(data(index, 3) + data(index, 2), 16)
-        nud_Table2.Value = Convert.ToInt32(data(index, 5) + data(index, 4), 16)
-        nud_Table3.Value = Convert.ToInt32(data(index, 7) + data(index, 6), 16)
-        nud_Table4.Value = Convert.ToInt32(data(index, 9) + data(index, 8), 16)
-        nud_Table5.Value = Convert.ToInt32(data(index, 11) + data(index, 10), 16)
-        nud_Table6.Value = Convert.ToInt32(data(index, 13) + data(index, 12), 16)
-        nud_Table7.Value = Convert.ToInt32(data(index, 15) + data(index, 14), 16)
-        nud_Table8.Value = Convert.ToInt32(data(index, 17) + data(index, 16), 16)
-        nud_Table9.Value = Convert.ToInt32(data(index, 19) + data(index, 18), 16)
-        nud_Table10.Value = Convert.ToInt32(data(index, 21) + data(index, 20), 16)
+        Try
+            nud_Table0.Value = Convert.ToInt32(data(index, 1) + data(index, 0), 16)
+            nud_Table1.Value = Convert.ToInt32(data(index, 3) + data(index, 2), 16)
+            nud_Table2.Value = Convert.ToInt32(data(index, 5) + data(index, 4), 16)
+            nud_Table3.Value = Convert.ToInt32(data(index, 7) + data(index, 6), 16)
+            nud_Table4.Value = Convert.ToInt32(data(index, 9) + data(index, 8), 16)
+            nud_Table5.Value = Convert.ToInt32(data(index, 11) + data(index, 10), 16)
+            nud_Table6.Value = Convert.ToInt32(data(index, 13) + data(index, 12), 16)
+            nud_Table7.Value = Convert.ToInt32(data(index, 15) + data(index, 14), 16)
+            nud_Table8.Value = Convert.ToInt32(data(index, 17) + data(index, 16), 16)
+            nud_Table9.Value = Convert.ToInt32(data(index, 19) + data(index, 18), 16)
+            nud_Table10.Value = Convert.ToInt32(data(index, 21) + data(index, 20), 16)
+        Catch ex As Exception
+            MessageBox.Show("Invalid information, Please verify connection and try again", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
 
         chr_InputConversion.Series(0).Points(0).SetValueY(nud_Table0.Value)
         chr_InputConversion.Series(0).Points(1).SetValueY(nud_Table1.Value)
@@ -238,6 +242,7 @@ Partial Public Class Form1
         ' Only images up to 24x24 pixels are accepted, matching the icon grid that draw renders.
         If sourceBitmap.Height >= 25 OrElse sourceBitmap.Width >= 25 Then
             MessageBox.Show("Image Resolution supported up to 24x24 Pixels", "Icon", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            sourceBitmap.Dispose()
             Exit Sub
         End If
         UpdateImageSPN(sourceBitmap, index)
@@ -353,6 +358,7 @@ Partial Public Class Form1
             Next
             txf = BitConverter.ToSingle(FloatByte, 0).ToString()
         Catch
+            txf = "0"
             MessageBox.Show("The supplied hex value is either empty or in an incorrect format. Use the following format: 00000000")
         End Try
         Return CType(txf, Single)
@@ -428,6 +434,7 @@ Partial Public Class Form1
             For i = 0 To 19
                 name = "p" & i.ToString
                 node = doc.GetElementsByTagName(name).Item(j)
+                str = ""
                 If node.HasChildNodes Then
                     str = node.ChildNodes(0).InnerText.ToString
                 End If
@@ -443,6 +450,7 @@ Partial Public Class Form1
             For i = 0 To 4
                 name = "p" & i.ToString
                 node = doc.GetElementsByTagName(name).Item(j)
+                str = ""
                 If node.HasChildNodes Then
                     str = node.ChildNodes(0).InnerText.ToString
                 End If
