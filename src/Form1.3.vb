@@ -29,14 +29,13 @@ Partial Public Class Form1
 
         Dim i As Byte
 
-        ' Or evaluates both sides, so ClaimAddress runs on every pass, including the fifth. Once i
-        ' reaches 5 the result is failure whatever that call returned. ClaimAddress waits up to
-        ' six times itself, so this gives at most 30 waits.
+        ' ClaimAddress runs on passes 1 to 5; i passes 5 only when none of them found the claim.
+        ' ClaimAddress waits up to six times itself, so this gives at most 30 waits.
         Do
             i = i + 1
-        Loop Until i >= 5 Or ClaimAddress()
+        Loop Until i > 5 OrElse ClaimAddress()
 
-        If i >= 5 Then
+        If i > 5 Then
             WriteText("Failed to get address claim", False)
             Return False
         Else
@@ -68,6 +67,8 @@ Partial Public Class Form1
 
         'Use ExtendedDataPage to pass in the EOLT_TEST_RESPONSE
 
+        ' Cleared so that a request with no reply does not leave the previous reply in place.
+        returndatabuffer = Nothing
         If bMessageWriteDMG Then
             m_can.WriteCommandDM14WG(bycommand, returndatabuffer, sEoltTestResponse, EOLT_TEST_RESPONSE)
         Else

@@ -55,7 +55,7 @@ Partial Public Class Form1
 
         WriteDM14Message("13", "E", "0", 1, EOLT_TEST_RESPONSE)
 
-        If returndatabuffer Is Nothing Then
+        If returndatabuffer = "" Then
             Return False
         End If
 

@@ -139,7 +139,6 @@ Partial Public Class Form1
     ''' Reads one row of memory area iArea at sLow/sHigh into sRow, or writes sRow there.
     ''' </summary>
     Private Function TransferRow(bWrite As Boolean, sLow As String, sHigh As String, iArea As Integer, ByRef sRow As String) As Boolean
-        returndatabuffer = Nothing
         If Not bWrite Then
             WriteDM14Message("13", sLow, sHigh, iArea, EOLT_TEST_RESPONSE)
             If returndatabuffer Is Nothing Then Return False

@@ -97,4 +97,14 @@ Public Class ConnectTests
         Assert.IsTrue(f.ts_btn_Initialize.Enabled)
         Assert.IsFalse(f.ts_btn_Read.Enabled)
     End Sub
+
+    <Test>
+    Public Sub AGaugeHeardOnlyAfterAMomentIsStillClaimed()
+        PCANBasic.Gauge.OnBus = False
+        Using timer As New Timer With {.Interval = 2000}
+            AddHandler timer.Tick, Sub() PCANBasic.Gauge.OnBus = True
+            timer.Start()
+            Connect()
+        End Using
+    End Sub
 End Class

@@ -73,4 +73,16 @@ Public Class ReadWriteTests
         f.ts_btn_Write.PerformClick()
         Assert.AreEqual("Failed to write the parameter list" & vbCrLf, f.lblInfo.Text)
     End Sub
+
+    <Test>
+    Public Sub AGaugeLostDuringTheSplashReadIsReported()
+        Connect()
+        f.chb_SplashUpdate.Checked = True
+        Using timer As New Timer With {.Interval = 50}
+            AddHandler timer.Tick, Sub() If f.lblInfo.Text.StartsWith("Reading Splash") Then PCANBasic.Gauge.OnBus = False
+            timer.Start()
+            f.ts_btn_Read.PerformClick()
+        End Using
+        Assert.AreEqual("Failed to read the splash" & vbCrLf, f.lblInfo.Text)
+    End Sub
 End Class

@@ -147,7 +147,8 @@ Public Class EvteRa
         Return Not Status
     End Function
     ''' <summary>
-    ''' Follows the same pattern as Uninitialize, for the protocol reset.
+    ''' Follows the same pattern as Uninitialize, for the protocol reset, except that an exception
+    ''' gives False.
     ''' </summary>
     Public Function reset() As Boolean
         Dim WaitTime As DateTime
@@ -163,6 +164,7 @@ Public Class EvteRa
                 If m_Protocol.reset = False Then Status = True
             End If
         Catch ex As Exception
+            Status = True
         End Try
         Return Not Status
     End Function
@@ -217,9 +219,8 @@ Public Class EvteRa
 
         While read_ctr = True
 
-            ' A failed read also ends the loop, and the last ID and data are then parsed as if a
-            ' claim had arrived.
-            read_ctr = read(MsgId, MsgData, s_Timeout)
+            ' A failed read leaves the last ID, which matched nothing, so the wait goes on.
+            read(MsgId, MsgData, s_Timeout)
             If MsgId = MESSAGE_ID_ADDRESS_CLAIM Then
                 Exit While
             ElseIf MsgId = MESSAGE_ID_ADDRESS_CLAIM_Programmed Then
@@ -518,9 +519,14 @@ Public Class EvteRa
         'Receive all packets
         For packet As Integer = 1 To totalMsgCount Step 1
 
-            If read(currMsgCount, headerData, TIMEOUT) = False Then
-                Return False
-            End If
+            ' Other traffic is read past: packets come as data transfer (PF 0xEB) and an abort as
+            ' connection management (PF 0xEC), both within TIMEOUT.
+            Dim wDeadline As DateTime = Now.AddMilliseconds(TIMEOUT)
+            Do
+                If read(currMsgCount, headerData, TIMEOUT) = False OrElse Now > wDeadline Then
+                    Return False
+                End If
+            Loop Until BitConverter.GetBytes(currMsgCount)(2) = &HEB OrElse BitConverter.GetBytes(currMsgCount)(2) = &HEC
 
             If headerData(0) = &HFF AndAlso _
                headerData(1) = &H3 AndAlso _
@@ -578,8 +584,8 @@ Public Class EvteRa
 
     ''' <summary>
     ''' Waits for a DM15 frame (PF 0xD8) and discards the others. Frames with PF 0xFE or 0 count
-    ''' toward the limit of 3. A failed read leaves the previous ID in place; at the start that ID
-    ''' is 0, which counts. On success ReadReturnID is "d8".
+    ''' toward the limit of 3, and so does a failed read, which gives ID 0. On success ReadReturnID
+    ''' is "d8".
     ''' </summary>
     Private Function ReadDM15Message(ByRef ReadReturnID As String, ByRef dataBuffer As Byte()) As Boolean
         Dim responseByte As Integer
@@ -587,6 +593,7 @@ Public Class EvteRa
         Dim bufferData As Byte() = New Byte(7) {}
         Dim tryCount As Integer
         Do
+            responseByte = 0
             read(responseByte, bufferData, TIMEOUT)
             Threading.Thread.Sleep(15)
             ' BitConverter is little-endian here, so index 2 is the PF byte. Example: 0x18D8FA17
@@ -638,8 +645,8 @@ Public Class EvteRa
 
     ''' <summary>
     ''' Dispatches on the PF byte of the received ID. 0xEB and 0xEF frames are copied out, and 0xEC
-    ''' frames starting with the RTS type are reassembled first. Any other PF still returns True and
-    ''' leaves dataBuffer as it was, so the caller sees its previous contents.
+    ''' frames starting with the RTS type are reassembled first. Any other PF returns False and
+    ''' leaves dataBuffer as it was.
     ''' </summary>
     Private Function ReadMessage(ByRef dataBuffer As Byte()) As Boolean
 
@@ -661,6 +668,8 @@ Public Class EvteRa
                     End If
                 End If
                 dataBuffer = bufferData
+            Case Else
+                Return False
         End Select
         Return True
     End Function
@@ -890,12 +899,13 @@ Public Class EvteRa
         m_Protocol.ClearBuffer()
         While True
             m_Protocol.WriteMessage(MESSAGE_ID_DDBI_ENTERMEMMORY, commandData)
-            ' Drains DM15 replies until a read fails; 15 successful reads in a row count as a
-            ' failed attempt.
+            trycount2 = 0
+            ' Drains DM15 replies until a read fails; none, or 15 successful reads in a row, count
+            ' as a failed attempt.
             Do While ReadDM15Message(SerialString, DM15Buffer) = True AndAlso trycount2 < 15
                 trycount2 += 1
             Loop
-            If trycount2 = 15 Then
+            If trycount2 = 15 OrElse trycount2 = 0 Then
             Else
                 trycount2 = 0
                 Threading.Thread.Sleep(15)
@@ -905,7 +915,7 @@ Public Class EvteRa
                     trycount2 += 1
 
                 Loop
-                If trycount2 <> 15 Then
+                If trycount2 <> 15 AndAlso trycount2 > 0 Then
                     trycount2 = 0
                     returnDataBuffer = String.Empty
                     For index As Integer = 0 To 7
