@@ -16,7 +16,7 @@ Friend Class NativeMethods
     <DllImport("user32", CharSet:=CharSet.Auto, SetLastError:=True)>
     Public Shared Function PostMessage(ByVal hwnd As IntPtr, ByVal msg As Integer, ByVal wparam As IntPtr, ByVal lparam As IntPtr) As Boolean : End Function
     <DllImport("user32", CharSet:=CharSet.Auto, SetLastError:=True)>
-    Public Shared Function SendMessage(ByVal hwnd As IntPtr, ByVal msg As Integer, ByVal wparam As IntPtr, ByVal lparam As IntPtr) As Object : End Function
+    Public Shared Function SendMessage(ByVal hwnd As IntPtr, ByVal msg As Integer, ByVal wparam As IntPtr, ByVal lparam As IntPtr) As IntPtr : End Function
     <DllImport("user32", CharSet:=CharSet.Auto, SetLastError:=True)>
     Public Shared Function RegisterWindowMessage(ByVal message As String) As Integer : End Function
     <DllImport("user32", CharSet:=CharSet.Auto, SetLastError:=True)>
@@ -26,12 +26,12 @@ Friend Class NativeMethods
     <DllImport("user32", CharSet:=CharSet.Auto, SetLastError:=True)>
     Public Shared Function GetClassName(ByVal hWnd As IntPtr, ByVal lpClassName As StringBuilder, ByVal nMaxCount As Integer) As IntPtr : End Function
     <DllImport("user32", CharSet:=CharSet.Auto, SetLastError:=True)>
-    Public Shared Function SetParent(ByVal hWndChild As IntPtr, ByVal hWndNewParent As IntPtr) As Long : End Function
+    Public Shared Function SetParent(ByVal hWndChild As IntPtr, ByVal hWndNewParent As IntPtr) As IntPtr : End Function
     <DllImport("user32", CharSet:=CharSet.Auto, SetLastError:=True)>
     Public Shared Function MoveWindow(ByVal hwnd As IntPtr, ByVal x As Integer, ByVal y As Integer, ByVal cx As Integer, ByVal cy As Integer, ByVal repaint As Boolean) As Boolean : End Function
     <DllImport("user32", CharSet:=CharSet.Auto, SetLastError:=True)>
     Public Shared Function IsWindow(ByVal hwnd As IntPtr) As Boolean : End Function
-    <DllImport("user32", CharSet:=CharSet.Auto, SetLastError:=True)>
+    <DllImport("user32", CharSet:=CharSet.Ansi, SetLastError:=True)>
     Public Shared Function FindWindowExA(ByVal parentHandle As IntPtr, ByVal childAfter As IntPtr, ByVal lclassName As String, ByVal windowTitle As String) As IntPtr : End Function
     ''' <summary>
     ''' nMaxCount is the StringBuilder capacity including the terminating null. Longer titles are

@@ -94,6 +94,8 @@ Public Class CPcanProtocol
                             End If
                         End If
                     Next
+                    ' No channel carries the requested device number.
+                    status = Peak.Can.Basic.TPCANStatus.PCAN_ERROR_INITIALIZE
                 Else
                     ErrorHandler("Invalid PCAN Address")
                     Return False
@@ -143,7 +145,7 @@ Public Class CPcanProtocol
     Public Overrides Function Uninitialize() As Boolean
         ' Join waits at most one second for the worker to see the cleared flag.
         m_RunThread = False
-        m_Thread.Join(1000) 'Time for thread to 'die'
+        If m_Thread.IsAlive Then m_Thread.Join(1000) 'Time for thread to 'die'
 
         Try
             Dim status As Peak.Can.Basic.TPCANStatus
@@ -168,7 +170,7 @@ Public Class CPcanProtocol
     ''' </summary>
     Public Overrides Function reset() As Boolean
         m_RunThread = False
-        m_Thread.Join(1000) 'Time for thread to 'die'
+        If m_Thread.IsAlive Then m_Thread.Join(1000) 'Time for thread to 'die'
 
         Try
             Dim status As Peak.Can.Basic.TPCANStatus

@@ -120,7 +120,7 @@ Public Class RS232_HAL
     End Function
 
     Public Overrides Function simpleRead(Optional s_Timeout As Integer = 8000) As Boolean
-        Dim canId As Integer
+        Dim canId As UInt32
         Dim canData() As Byte
         Dim canBuf(m_DataBufferLength - 1) As Byte
         Dim s_time As Date
@@ -152,7 +152,7 @@ Public Class RS232_HAL
         Next
 
         ' Rebuilds the ID high byte first: 12 34 56 78 gives &H12345678.
-        canId = (CInt(canBuf(0))) * &H100 * &H100 * &H100 + (CInt(canBuf(1))) * &H100 * &H100 + (CInt(canBuf(2))) * &H100 + CInt(canBuf(3))
+        canId = (CUInt(canBuf(0))) * &H100 * &H100 * &H100 + (CInt(canBuf(1))) * &H100 * &H100 + (CInt(canBuf(2))) * &H100 + CInt(canBuf(3))
 
         ' Always 8 data bytes. The length byte at index 4 is skipped, not used.
         If m_DataBufferLength = 14 Then
