@@ -140,8 +140,7 @@ Partial Public Class Form1
     ''' </summary>
     Private Function TransferRow(bWrite As Boolean, sLow As String, sHigh As String, iArea As Integer, ByRef sRow As String) As Boolean
         If Not bWrite Then
-            WriteDM14Message("13", sLow, sHigh, iArea, EOLT_TEST_RESPONSE)
-            If returndatabuffer Is Nothing Then Return False
+            If Not WriteDM14Message("13", sLow, sHigh, iArea, EOLT_TEST_RESPONSE) Then Return False
             sRow = returndatabuffer
             Return True
         End If

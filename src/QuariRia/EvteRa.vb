@@ -215,9 +215,8 @@ Public Class EvteRa
      
         Dim Defaultid As String = "18FF0000"
         m_Protocol.ClearBuffer()
-        Dim read_ctr As Boolean = True
 
-        While read_ctr = True
+        While True
 
             ' A failed read leaves the last ID, which matched nothing, so the wait goes on.
             read(MsgId, MsgData, s_Timeout)
