@@ -110,7 +110,7 @@ Partial Public Class Form1
         For n = 0 To 11
             spnaddr(n)
             For r = 0 To 19
-                If Not TransferRow(bWrite, a2, a1, SPN_AREA, dataspn(n, r)) Then Return "record of SPN " & (n + 1)
+                If Not TransferRow(bWrite, sAddressLow, sAddressHigh, SPN_AREA, dataspn(n, r)) Then Return "record of SPN " & (n + 1)
                 nadd(7)
             Next
             tstProgressBar.Value = n + 1
@@ -118,7 +118,7 @@ Partial Public Class Form1
         For input = 1 To 4
             ANALOG_TABLE()
             For r = 22 To 26
-                If Not TransferRow(bWrite, a4, a3, SPN_AREA, dataspn(input - 1, r)) Then Return "analog table of INPUT " & input
+                If Not TransferRow(bWrite, sTableAddressLow, sTableAddressHigh, SPN_AREA, dataspn(input - 1, r)) Then Return "analog table of INPUT " & input
                 nadd1(7)
             Next
         Next
@@ -126,7 +126,7 @@ Partial Public Class Form1
             Dim sRows() As String = LEDRows(n)
             MoveAdresstoLEDPos(n)
             For r = 0 To 1
-                If Not TransferRow(bWrite, a2, a1, SPN_AREA, sRows(r)) Then Return "warning lights of SPN " & (n + 1)
+                If Not TransferRow(bWrite, sAddressLow, sAddressHigh, SPN_AREA, sRows(r)) Then Return "warning lights of SPN " & (n + 1)
                 nadd(7)
             Next
             If Not bWrite Then SetLEDRows(n, sRows)

@@ -122,10 +122,10 @@ Partial Public Class Form1
             For n = 0 To datasplash.Length - 4
                 ' Entries hold the raw replies stored by ReadSplash. The two leading characters
                 ' are dropped and the next fourteen, seven bytes, are sent.
-                If Not TransferRow(True, a2, a1, 3, datasplash(n)) Then Return False
+                If Not TransferRow(True, sAddressLow, sAddressHigh, 3, datasplash(n)) Then Return False
                 Threading.Thread.Sleep(5)
-                ' Advances the address in a1/a2 by the seven bytes just written, matching the step
-                ' in ReadSplash.
+                ' Advances the address in sAddressHigh/sAddressLow by the seven bytes just written,
+                ' matching the step in ReadSplash.
                 nadd(7)
                 ' n / (Length - 4) is a Double, so the bar reaches Maximum on the last chunk.
                 ' Example: Length 104 and n 50 give half of Maximum.
@@ -155,7 +155,7 @@ Partial Public Class Form1
             For n = 0 To datasplash.Length - 4
                 ReadDataBuffer = String.Empty
 
-                WriteDM14Message("13", a2, a1, 3, EOLT_TEST_RESPONSE)
+                WriteDM14Message("13", sAddressLow, sAddressHigh, 3, EOLT_TEST_RESPONSE)
                 If (returndatabuffer Is Nothing) Or (returndatabuffer Is String.Empty) Then
                     Return False
                 End If
@@ -178,78 +178,80 @@ Partial Public Class Form1
     End Function
 
     ''' <summary>
-    ''' Joins a1 and a2 as one hex address, adds bl, then splits it again, with the first hex digit
-    ''' going to a1 and the next two to a2. Example: a1 "0", a2 "F9", bl 7 gives &amp;H100, so a1 is
-    ''' "1" and a2 is "00". The split assumes a three-digit result.
+    ''' Joins sAddressHigh and sAddressLow as one hex address, adds bl, then splits it again, with the
+    ''' first hex digit going to sAddressHigh and the next two to sAddressLow. Example: sAddressHigh
+    ''' "0", sAddressLow "F9", bl 7 gives &amp;H100, so sAddressHigh is "1" and sAddressLow is "00".
+    ''' The split assumes a three-digit result.
     ''' </summary>
     Private Sub nadd(bl As Integer)
-        a = a1 & a2
-        a = (Convert.ToUInt32(a, 16))
-        a = (CDbl(a) + bl).ToString
-        a = Hex(a)
-        Dim iLen As Integer = Len(a)
+        sAddress = sAddressHigh & sAddressLow
+        sAddress = (Convert.ToUInt32(sAddress, 16))
+        sAddress = (CDbl(sAddress) + bl).ToString
+        sAddress = Hex(sAddress)
+        Dim iLen As Integer = Len(sAddress)
         If (iLen = 1) Then
-            a = a.PadLeft(2, "0")
+            sAddress = sAddress.PadLeft(2, "0")
         End If
         ' This also covers the one-digit case above, so the result always has at least three
         ' digits.
         If (iLen < 3) Then
-            a = a.PadLeft(3, "0")
+            sAddress = sAddress.PadLeft(3, "0")
         End If
-        a1 = Strings.Mid(a, 1, 1)
-        a2 = Strings.Mid(a, 2, 2)
+        sAddressHigh = Strings.Mid(sAddress, 1, 1)
+        sAddressLow = Strings.Mid(sAddress, 2, 2)
     End Sub
     ''' <summary>
-    ''' Same stepping as nadd, applied to a3 and a4.
+    ''' Same stepping as nadd, applied to sTableAddressHigh and sTableAddressLow.
     ''' </summary>
     Private Sub nadd1(bl As Integer)
-        a = a3 & a4
-        a = (Convert.ToUInt32(a, 16))
-        a = (CDbl(a) + bl).ToString
-        a = Hex(a)
-        Dim iLen As Integer = Len(a)
+        sAddress = sTableAddressHigh & sTableAddressLow
+        sAddress = (Convert.ToUInt32(sAddress, 16))
+        sAddress = (CDbl(sAddress) + bl).ToString
+        sAddress = Hex(sAddress)
+        Dim iLen As Integer = Len(sAddress)
         If (iLen = 1) Then
-            a = a.PadLeft(2, "0")
+            sAddress = sAddress.PadLeft(2, "0")
         End If
         If (iLen < 3) Then
-            a = a.PadLeft(3, "0")
+            sAddress = sAddress.PadLeft(3, "0")
         End If
-        a3 = Strings.Mid(a, 1, 1)
-        a4 = Strings.Mid(a, 2, 2)
+        sTableAddressHigh = Strings.Mid(sAddress, 1, 1)
+        sTableAddressLow = Strings.Mid(sAddress, 2, 2)
     End Sub
     ''' <summary>
     ''' The entry address is &amp;H85 plus &amp;H98 per index. Example: iSPNn 2 gives &amp;H85 +
-    ''' &amp;H130 = &amp;H1B5, padded to "01B5", so a1 is "01" and a2 is "B5".
+    ''' &amp;H130 = &amp;H1B5, padded to "01B5", so sAddressHigh is "01" and sAddressLow is
+    ''' "B5".
     ''' </summary>
     Private Sub MoveAdresstoLEDPos(iSPNn As Integer)
-        'Get address of splash image
-        Dim strSpashAddress = "98"
+        'Size of an SPN record, and where its warning lights start
+        Dim strSPNRecordSize = "98"
         Dim strSPNListAddress = "85"
 
-        Dim iSpashAddress As Integer = Integer.Parse(strSpashAddress, System.Globalization.NumberStyles.HexNumber)
+        Dim iAddress As Integer = Integer.Parse(strSPNRecordSize, System.Globalization.NumberStyles.HexNumber)
         Dim iSPNListAddress As Integer = Integer.Parse(strSPNListAddress, System.Globalization.NumberStyles.HexNumber)
 
         'Get address of SPN in PGN
-        iSpashAddress = iSPNListAddress + (iSpashAddress * iSPNn)
+        iAddress = iSPNListAddress + (iAddress * iSPNn)
 
         'Determine end destination to move to
-        Dim strFinalAddress = iSpashAddress.ToString("X")
+        Dim strFinalAddress = iAddress.ToString("X")
 
         'Pad Address if needed
         strFinalAddress = strFinalAddress.PadLeft(4, "0")
 
         'Determine msb and lsb of PGN
-        a2 = strFinalAddress.Substring(2, 2)
-        a1 = strFinalAddress.Substring(0, 2)
+        sAddressLow = strFinalAddress.Substring(2, 2)
+        sAddressHigh = strFinalAddress.Substring(0, 2)
     End Sub
 
     Private Sub sortspns()
 
         Dim spn As Integer
-        Dim ileddefault As Integer
-        ileddefault = 0
+        Dim iInput As Integer
+        iInput = 0
         If (cmb_Input.SelectedIndex > -1) Then
-            ileddefault = cmb_Input.SelectedIndex
+            iInput = cmb_Input.SelectedIndex
         End If
         spn = 0
         If (cmb_SPN.SelectedIndex > -1) Then
@@ -291,11 +293,11 @@ Partial Public Class Form1
         spnlist(spn, 27) = Mid(dataspn(spn, 19), 3, 15)
         ' Fields 28 to 32 come from the selected input's rows 22 to 26, not from the selected
         ' SPN's rows.
-        spnlist(ileddefault, 28) = Mid(dataspn(ileddefault, 22), 3, 15)
-        spnlist(ileddefault, 29) = Mid(dataspn(ileddefault, 23), 3, 15)
-        spnlist(ileddefault, 30) = Mid(dataspn(ileddefault, 24), 3, 15)
-        spnlist(ileddefault, 31) = Mid(dataspn(ileddefault, 25), 3, 15)
-        spnlist(ileddefault, 32) = Mid(dataspn(ileddefault, 26), 3, 4)
+        spnlist(iInput, 28) = Mid(dataspn(iInput, 22), 3, 15)
+        spnlist(iInput, 29) = Mid(dataspn(iInput, 23), 3, 15)
+        spnlist(iInput, 30) = Mid(dataspn(iInput, 24), 3, 15)
+        spnlist(iInput, 31) = Mid(dataspn(iInput, 25), 3, 15)
+        spnlist(iInput, 32) = Mid(dataspn(iInput, 26), 3, 4)
 
         spnscreen()
     End Sub
@@ -450,17 +452,13 @@ Partial Public Class Form1
             txt_Name.Text = value
             txt_Name.Refresh()
 
-            Dim data1111 As String = spnlist(spn, 15)
-            Dim strHold2 As String = String.Empty
-            For y = 0 To data1111.Count - 1
-                strHold2 += data1111(y)
+            Dim sUnitsHex As String = spnlist(spn, 15)
+            Dim sUnits As String = String.Empty
+            For i = 0 To sUnitsHex.Length - 1 Step 2
+                Dim ch1 As String = sUnitsHex.Substring(i, 2)
+                sUnits += Convert.ToChar(Convert.ToUInt32(ch1, 16)).ToString
             Next
-            Dim value1111 As String = String.Empty
-            For i = 0 To strHold2.Length - 1 Step 2
-                Dim ch1 As String = strHold2.Substring(i, 2)
-                value1111 += Convert.ToChar(Convert.ToUInt32(ch1, 16)).ToString
-            Next
-            txt_Units.Text = value1111
+            txt_Units.Text = sUnits
             txt_Units.Refresh()
 
             Dim Index As Integer = Convert.ToInt32(spnlist(spn, 33), 16)

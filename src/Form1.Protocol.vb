@@ -124,7 +124,7 @@ Partial Public Class Form1
         Dim Timeout As Integer = 3000
 
 
-        m_can.SourceAddress = PointsToDistribute
+        m_can.SourceAddress = ToolSourceAddress
         m_can.MessageType_Command = &H10 'Message Commands
         m_can.MessageType_Response = EOLT_TEST_RESPONSE
 
@@ -341,71 +341,71 @@ Partial Public Class Form1
         End If
     End Sub
     ''' <summary>
-    ''' The offset is spn × &amp;H98, split into a1 (high byte) and a2 (low byte). For example, spn
-    ''' 3 gives &amp;H1C8 = 456, so a1 is "01" and a2 is "C8". Values above 11 leave a1 and a2
-    ''' unchanged.
+    ''' The offset is spn × &amp;H98, split into sAddressHigh (high byte) and sAddressLow (low
+    ''' byte). For example, spn 3 gives &amp;H1C8 = 456, so sAddressHigh is "01" and sAddressLow is
+    ''' "C8". Values above 11 leave sAddressHigh and sAddressLow unchanged.
     ''' </summary>
     Private Sub spnaddr(ByVal spn As Byte)
         Select Case spn
             Case 0
-                a2 = "0"
-                a1 = "0"
+                sAddressLow = "0"
+                sAddressHigh = "0"
             Case 1
-                a2 = "98"
-                a1 = "0"
+                sAddressLow = "98"
+                sAddressHigh = "0"
             Case 2
-                a2 = "30"
-                a1 = "01"
+                sAddressLow = "30"
+                sAddressHigh = "01"
             Case 3
-                a2 = "C8"
-                a1 = "01"
+                sAddressLow = "C8"
+                sAddressHigh = "01"
             Case 4
-                a2 = "60"
-                a1 = "02"
+                sAddressLow = "60"
+                sAddressHigh = "02"
             Case 5
-                a2 = "F8"
-                a1 = "02"
+                sAddressLow = "F8"
+                sAddressHigh = "02"
             Case 6
-                a2 = "90"
-                a1 = "03"
+                sAddressLow = "90"
+                sAddressHigh = "03"
             Case 7
-                a2 = "28"
-                a1 = "04"
+                sAddressLow = "28"
+                sAddressHigh = "04"
             Case 8
-                a2 = "C0"
-                a1 = "04"
+                sAddressLow = "C0"
+                sAddressHigh = "04"
             Case 9
-                a2 = "58"
-                a1 = "05"
+                sAddressLow = "58"
+                sAddressHigh = "05"
             Case 10
-                a2 = "F0"
-                a1 = "05"
+                sAddressLow = "F0"
+                sAddressHigh = "05"
             Case 11
-                a2 = "88"
-                a1 = "06"
+                sAddressLow = "88"
+                sAddressHigh = "06"
         End Select
     End Sub
   
     ''' <summary>
     ''' Only " 1" to " 4", with the leading space, match. Tables start at &amp;H720 and step by
-    ''' &amp;H16 (22). Any other input leaves a3 and a4 empty.
+    ''' &amp;H16 (22). Any other input leaves sTableAddressHigh and sTableAddressLow empty.
     ''' </summary>
     Private Sub ANALOG_TABLE()
-        a4 = ""
-        a3 = ""
+        sTableAddressLow = ""
+        sTableAddressHigh = ""
         Select Case input
             Case " 1"
-                a4 = "20"
-                a3 = "07"
+                sTableAddressLow = "20"
+                sTableAddressHigh = "07"
             Case " 2"
-                a4 = "36"
-                a3 = "07"
+                sTableAddressLow = "36"
+                sTableAddressHigh = "07"
             Case " 3"
-                a4 = "4C"
-                a3 = "07"
+                sTableAddressLow = "4C"
+                sTableAddressHigh = "07"
             Case " 4"
-                a4 = "62"
-                a3 = "07"
+                sTableAddressLow = "62"
+                sTableAddressHigh = "07"
         End Select
     End Sub
     Private Function readpnsw() As Boolean

@@ -212,7 +212,7 @@ Partial Public Class Form1
 
     End Sub
 
-    Private Sub Button7_Click(sender As Object, e As EventArgs) Handles btn_LoadImage.Click
+    Private Sub btn_LoadImage_Click(sender As Object, e As EventArgs) Handles btn_LoadImage.Click
 
         'grab the image using filedialog
         Dim index As Integer

@@ -108,12 +108,12 @@ Partial Public Class Form1
     Private returndatabuffer As String
     Private EPROMDATA As String
     Private initialized As Boolean
-    Private a1 As String
-    Private a2 As String
-    Private a3 As String
-    Private a4 As String
+    Private sAddressHigh As String
+    Private sAddressLow As String
+    Private sTableAddressHigh As String
+    Private sTableAddressLow As String
     Private txf As String
-    Private a As String
+    Private sAddress As String
     Private st As List(Of String)
     Private input As Integer
     Private l As Integer
@@ -135,7 +135,7 @@ Partial Public Class Form1
     ''' negative.
     ''' </summary>
     Private Const bExitCountMax As Byte = 6
-    Private Const PointsToDistribute As Integer = 250
+    Private Const ToolSourceAddress As Integer = 250
 
 #End Region
 End Class

@@ -217,15 +217,15 @@ Public Class CPcanProtocol
     ''' not 8, and such a frame is dropped.
     ''' </summary>
     Public Overrides Function simpleRead(Optional s_timeout As Integer = 8000) As Boolean
-        Dim status As New Peak.Can.Basic.TPCANMsg
+        Dim canMsg As New Peak.Can.Basic.TPCANMsg
         Dim returnStatus As Peak.Can.Basic.TPCANStatus
         Dim s_time = 0
         Thread.Sleep(10)
         System.Windows.Forms.Application.DoEvents()
-        returnStatus = Peak.Can.Basic.PCANBasic.Read(m_PcanHandle, status)
+        returnStatus = Peak.Can.Basic.PCANBasic.Read(m_PcanHandle, canMsg)
 
-        If (returnStatus = Peak.Can.Basic.TPCANStatus.PCAN_ERROR_OK) AndAlso status.LEN = 8 Then
-            RxHandler(status.ID, status.DATA)
+        If (returnStatus = Peak.Can.Basic.TPCANStatus.PCAN_ERROR_OK) AndAlso canMsg.LEN = 8 Then
+            RxHandler(canMsg.ID, canMsg.DATA)
             Return True
         Else
             Return False
@@ -237,21 +237,21 @@ Public Class CPcanProtocol
     ''' message goes out with LEN set to its length.
     ''' </summary>
     Private Function Write(ByVal messageId As Integer, ByVal message() As Byte) As Boolean
-        Dim status As New Peak.Can.Basic.TPCANMsg
+        Dim canMsg As New Peak.Can.Basic.TPCANMsg
         Dim returnStatus As Peak.Can.Basic.TPCANStatus = Nothing
         Dim data() As Byte = New Byte(7) {}
 
         ' Sent as an extended frame. A negative messageId throws in CUInt.
-        status.ID = CUInt(messageId)
-        status.MSGTYPE = Peak.Can.Basic.TPCANMessageType.PCAN_MESSAGE_EXTENDED
-        status.LEN = CByte(message.Length)
-        status.DATA = data
+        canMsg.ID = CUInt(messageId)
+        canMsg.MSGTYPE = Peak.Can.Basic.TPCANMessageType.PCAN_MESSAGE_EXTENDED
+        canMsg.LEN = CByte(message.Length)
+        canMsg.DATA = data
 
         For a As Integer = 0 To message.Length - 1
-            status.DATA(a) = message(a)
+            canMsg.DATA(a) = message(a)
         Next
 
-        returnStatus = Peak.Can.Basic.PCANBasic.Write(m_PcanHandle, status)
+        returnStatus = Peak.Can.Basic.PCANBasic.Write(m_PcanHandle, canMsg)
 
         If returnStatus = Peak.Can.Basic.TPCANStatus.PCAN_ERROR_OK Then
             ' Tx reports the caller's array, not the padded 8-byte copy.

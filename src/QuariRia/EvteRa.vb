@@ -25,10 +25,9 @@ Public Class EvteRa
     ''' </summary>
     Const PGN = 61184
     ''' <summary>
-    ''' This is also the 10 ms sleep in every polling loop here, so changing it changes those
-    ''' delays.
+    ''' Milliseconds slept in every polling loop here.
     ''' </summary>
-    Const SERIAL_NUMBER_LENGTH = 10
+    Const POLL_INTERVAL = 10
 
     Const CLIENT_SOURCE_ADDRESS = &HC8
     ''' <summary>
@@ -136,7 +135,7 @@ Public Class EvteRa
      
             Do
                 Application.DoEvents()
-                Threading.Thread.Sleep(SERIAL_NUMBER_LENGTH)
+                Threading.Thread.Sleep(POLL_INTERVAL)
             Loop Until Now > WaitTime
         Try
             If m_Protocol IsNot Nothing Then
@@ -157,7 +156,7 @@ Public Class EvteRa
 
         Do
             Application.DoEvents()
-            Threading.Thread.Sleep(SERIAL_NUMBER_LENGTH)
+            Threading.Thread.Sleep(POLL_INTERVAL)
         Loop Until Now > WaitTime
         Try
             If m_Protocol IsNot Nothing Then
@@ -233,7 +232,7 @@ Public Class EvteRa
             If s_Timeout > 0 AndAlso wStartTime.AddMilliseconds(s_Timeout) < Now Then
                 Return "Fail"
             End If
-            Threading.Thread.Sleep(SERIAL_NUMBER_LENGTH)
+            Threading.Thread.Sleep(POLL_INTERVAL)
         End While
 
 
@@ -274,7 +273,7 @@ Public Class EvteRa
         m_Protocol.ClearBuffer()
         If m_Protocol.WriteMessage(MESSAGE_ID_DDBI_ENTERMEMMORY, commandData) = False Then Return False
         While True
-            Threading.Thread.Sleep(SERIAL_NUMBER_LENGTH)
+            Threading.Thread.Sleep(POLL_INTERVAL)
             If statusBuffer(0) <> &H11 Then
             Else
                 If statusBuffer(1) <> Convert.ToInt32(DM15Return, 16) Then
@@ -316,7 +315,7 @@ Public Class EvteRa
         m_Protocol.ClearBuffer()
         While True
             If m_Protocol.WriteMessage(MESSAGE_ID_STANDARDDDBI, commandData) = False Then Return False
-            Threading.Thread.Sleep(SERIAL_NUMBER_LENGTH)
+            Threading.Thread.Sleep(POLL_INTERVAL)
 
             If ReadDM15Message(SerialString, statusBuffer) = False Then
             ElseIf statusBuffer(0) <> &H7 AndAlso statusBuffer(0) <> &HE5 Then
@@ -443,7 +442,7 @@ Public Class EvteRa
         End If
         While True
 
-            Threading.Thread.Sleep(SERIAL_NUMBER_LENGTH)
+            Threading.Thread.Sleep(POLL_INTERVAL)
             ' A failed read uses up a retry; EOMA frames are skipped without using one.
             If ReadMessage(statusBuffer) = False Then
 
@@ -618,8 +617,8 @@ Public Class EvteRa
         Dim byteBuffer As Byte() = New Byte(4) {}
         Dim bufferData As Byte() = New Byte(7) {}
         Dim tryCount As Integer
-        Dim RetryCount2 As DateTime
-        RetryCount2 = Now.AddMilliseconds(TIMEOUT)
+        Dim wDeadline As DateTime
+        wDeadline = Now.AddMilliseconds(TIMEOUT)
         Do
             read(responseByte, bufferData, TIMEOUT)
             byteBuffer = BitConverter.GetBytes(responseByte)
@@ -630,7 +629,7 @@ Public Class EvteRa
                     Return False
                 End If
             End If
-            If Now > RetryCount2 Then
+            If Now > wDeadline Then
                 Array.Clear(dataBuffer, 0, dataBuffer.Length)
                 ReadReturnID = ""
                 Return False
@@ -686,7 +685,7 @@ Public Class EvteRa
 
         If m_Protocol.simpleRead(EvteRa.TIMEOUT) = False Then Return False
 
-        Threading.Thread.Sleep(SERIAL_NUMBER_LENGTH)
+        Threading.Thread.Sleep(POLL_INTERVAL)
         Do
             Application.DoEvents()
             If Threading.Thread.VolatileRead(rxData.Count) > 0 Then
