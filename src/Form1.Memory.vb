@@ -145,16 +145,12 @@ Partial Public Class Form1
 
     Private Function ReadSplash() As Boolean
         Try
-            Dim ReadDataBuffer As String
-
             WriteText("Reading Splash:  Please Wait", True)
             tstProgressBar.Value = 0
             tstProgressBar.Visible = True
 
             spnaddr(0)
             For n = 0 To datasplash.Length - 4
-                ReadDataBuffer = String.Empty
-
                 WriteDM14Message("13", sAddressLow, sAddressHigh, 3, EOLT_TEST_RESPONSE)
                 If (returndatabuffer Is Nothing) Or (returndatabuffer Is String.Empty) Then
                     Return False

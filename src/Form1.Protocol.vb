@@ -97,8 +97,7 @@ Partial Public Class Form1
         Dim dataByte(7) As Byte
 
         Dim sEoltTestResponse As String = "19"
-        ' The round trip through a string leaves MessageLength unchanged.
-        command(0) = CByte(Convert.ToString(MessageLength))
+        command(0) = MessageLength
         command(1) = Convert.ToInt32((Mid(Message, 1, 2)), 16)
         command(2) = Convert.ToInt32((Mid(Message, 3, 2)), 16)
         command(3) = Convert.ToInt32((Mid(Message, 5, 2)), 16)
@@ -125,7 +124,7 @@ Partial Public Class Form1
 
 
         m_can.SourceAddress = ToolSourceAddress
-        m_can.MessageType_Command = &H10 'Message Commands
+        m_can.MessageType_Command = QuariRia.MessageType.EOLT_TEST_COMMAND
         m_can.MessageType_Response = EOLT_TEST_RESPONSE
 
 
@@ -447,14 +446,14 @@ Partial Public Class Form1
 
         WriteDM14Message("13", "7", "0", 0, EOLT_TEST_RESPONSE)
         If returndatabuffer Is Nothing Then
-            info(7) = Convert.ToString("0")
+            info(7) = "0"
         Else
             info(7) = Convert.ToString(Convert.ToInt32(returndatabuffer.Substring(2, 2), 16))
         End If
 
         ' A table version byte of 255 is shown as 0, as is a missing reply.
         If info(7) = 255 Then
-            info(7) = Convert.ToString(0)
+            info(7) = "0"
         End If
         lbl_SWVersion_Data.Text = info(3) & "." & info(2) & "." & info(1) & "." & info(0)
         lbl_PartNumber_Data.Text = info(6) & info(5) & info(4)

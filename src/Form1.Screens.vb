@@ -130,8 +130,8 @@ Partial Public Class Form1
         Dim i, r As Integer
         Dim index As Integer
         index = If(cmb_SPN.SelectedIndex > -1, cmb_SPN.SelectedIndex, 0)
-        y = Convert.ToInt32((Mid((spnlist(index, 16)), 3, 2)).ToString, 16)
-        z = Convert.ToInt32((Mid((spnlist(index, 16)), 1, 2)).ToString, 16)
+        y = Convert.ToInt32(Mid(spnlist(index, 16), 3, 2), 16)
+        z = Convert.ToInt32(Mid(spnlist(index, 16), 1, 2), 16)
 
         ' Each icon row is 24 bits, written as 6 hex digits. The rows are packed back to back
         ' across spnlist columns 16 to 27, so some rows join the tail of one column to the head of
@@ -268,7 +268,6 @@ Partial Public Class Form1
     Private Function convertBintohexEx(ByVal binval As String)
         Dim decValue As UInteger
         Dim result As String = ""
-        Dim hex As String
         Dim size As Integer
         Dim reserve As String = binval
 
@@ -291,9 +290,7 @@ Partial Public Class Form1
         size = Math.Ceiling(binval.Length / 4)
         result = result.Substring(result.Length - size, size)
 
-        hex = result
-
-        Return hex
+        Return result
     End Function
     Private Function convertHexToBin(ByVal sHexVal As String)
 
@@ -365,15 +362,13 @@ Partial Public Class Form1
 
     End Function
     Private Function convertfloattohex(ByVal f As String) As String
-        Dim hexx As String
         Dim Value As Single
         Value = Single.Parse(f)
 
         Dim SingleBytes As Byte() = BitConverter.GetBytes(Value)
 
         Dim SingleHex As String = BitConverter.ToString(SingleBytes)
-        hexx = SingleHex.Replace("-", "")
-        Return hexx.ToString
+        Return SingleHex.Replace("-", "")
     End Function
     Public Function StringToHex(ByVal text As String) As String
         Dim hex As String = String.Empty
@@ -436,7 +431,7 @@ Partial Public Class Form1
                 node = doc.GetElementsByTagName(name).Item(j)
                 str = ""
                 If node.HasChildNodes Then
-                    str = node.ChildNodes(0).InnerText.ToString
+                    str = node.ChildNodes(0).InnerText
                 End If
                 dataspn(j, i) = str
             Next
@@ -452,7 +447,7 @@ Partial Public Class Form1
                 node = doc.GetElementsByTagName(name).Item(j)
                 str = ""
                 If node.HasChildNodes Then
-                    str = node.ChildNodes(0).InnerText.ToString
+                    str = node.ChildNodes(0).InnerText
                 End If
                 dataspn(l, m) = str
                 m += 1

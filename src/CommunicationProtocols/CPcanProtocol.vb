@@ -219,7 +219,6 @@ Public Class CPcanProtocol
     Public Overrides Function simpleRead(Optional s_timeout As Integer = 8000) As Boolean
         Dim canMsg As New Peak.Can.Basic.TPCANMsg
         Dim returnStatus As Peak.Can.Basic.TPCANStatus
-        Dim s_time = 0
         Thread.Sleep(10)
         System.Windows.Forms.Application.DoEvents()
         returnStatus = Peak.Can.Basic.PCANBasic.Read(m_PcanHandle, canMsg)
@@ -269,8 +268,7 @@ Public Class CPcanProtocol
     Private Sub ProcessSendQueue()
         SyncLock (m_MessageToSendQueue)
             If m_MessageToSendQueue.Count > 0 Then
-                Dim temp As New CanMessage
-                temp = m_MessageToSendQueue.Dequeue()
+                Dim temp As CanMessage = m_MessageToSendQueue.Dequeue()
                 Write(CInt(temp.Id), temp.data)
             End If
         End SyncLock
@@ -339,7 +337,7 @@ Public Class CPcanProtocol
     ''' form. The two hex digits after "(" become the handle.
     ''' </summary>
     Private Sub GetDevice()
-        Dim tmp As String = CType(m_DeviceList(0), String)
+        Dim tmp As String = m_DeviceList(0)
         tmp = tmp.Substring(tmp.IndexOf("("c) + 1, 2)
         m_PcanHandle = Convert.ToByte(tmp, 16)
     End Sub

@@ -164,7 +164,7 @@ Public Class RS232_HAL
 
         End If
 
-        RxHandler(CType(canId, UInt32), canData)
+        RxHandler(canId, canData)
 
         Return True
 

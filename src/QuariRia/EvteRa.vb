@@ -69,9 +69,9 @@ Public Class EvteRa
     '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
     
     Dim m_MessageType_Command As Byte = &H9A
-    Dim m_MessageType_Response As Byte = &H11
-    Dim m_MessageType_EOMA As Byte = &H13
-    Dim m_MessageType_FillerByte As Byte = &HFF
+    Dim m_MessageType_Response As Byte = MessageType.EOLT_TEST_RESPONSE
+    Dim m_MessageType_EOMA As Byte = MessageType.EOMA
+    Dim m_MessageType_FillerByte As Byte = MessageType.FILLER_BYTE
     Dim m_MessageType_RTS As Byte = &H10
     Dim m_MessageType_CTS As Byte = &H11
 
@@ -208,11 +208,9 @@ Public Class EvteRa
         Dim MsgData(7) As Byte
         Dim wStartTime As DateTime = Now
 
-        Dim SerialString As String = String.Empty
         Dim byteHexBinaryString As String
      
      
-        Dim Defaultid As String = "18FF0000"
         m_Protocol.ClearBuffer()
 
         While True
@@ -222,7 +220,6 @@ Public Class EvteRa
             If MsgId = MESSAGE_ID_ADDRESS_CLAIM Then
                 Exit While
             ElseIf MsgId = MESSAGE_ID_ADDRESS_CLAIM_Programmed Then
-                SerialString = Mid(Convert.ToString(MsgId, 16), 3, 4)
                 Exit While
             ElseIf MsgId > 200000000 And MsgId <> &H18FEFC00 Then
                 Exit While
@@ -266,7 +263,6 @@ Public Class EvteRa
         Return True
     End Function
     Private Function ReadCommandDDBI_DM14(ByVal commandData As Byte(), ByRef returnDataBuffer As Byte(), ByRef DM15Return As String) As Boolean
-        Dim SerialString As String = String.Empty
         Dim tryCount As Integer = 0
 
         Dim statusBuffer As Byte() = New Byte(7) {}
@@ -295,7 +291,7 @@ Public Class EvteRa
             End If
 
             tryCount += 1
-            If tryCount > 2 OrElse statusBuffer(1) = &H43 Then
+            If tryCount > 2 OrElse statusBuffer(1) = ErrorResponse.NACK Then
                 Return False
             End If
         End While
@@ -326,7 +322,7 @@ Public Class EvteRa
             End If
 
             tryCount += 1
-            If tryCount > 2 OrElse statusBuffer(1) = &H43 Then
+            If tryCount > 2 OrElse statusBuffer(1) = ErrorResponse.NACK Then
                 Return False
             End If
 
@@ -359,7 +355,6 @@ Public Class EvteRa
         Dim returnID As Integer
         Dim tryCount As Integer = 0
         Dim statusBuffer As Byte() = New Byte(7) {}
-        Dim Msgflag As Boolean
 
         m_Protocol.ClearBuffer()
         If commandData.Length > 8 Then
@@ -449,9 +444,9 @@ Public Class EvteRa
             ElseIf statusBuffer(0) = m_MessageType_EOMA Then
                 Continue While
 
-            ElseIf statusBuffer(0) <> &H11 Then
+            ElseIf statusBuffer(0) <> MessageType.EOLT_TEST_RESPONSE Then
                 Return False
-            ElseIf statusBuffer(1) <> &H3 Then
+            ElseIf statusBuffer(1) <> EoltResponse.OK Then
                 Return False
             ElseIf statusBuffer(2) <> commandData(2) Then
                 Return False
@@ -464,7 +459,7 @@ Public Class EvteRa
 
             tryCount += 1
             ' The loop allows at most 5 unmatched reads, fewer if byte 1 is 0x43.
-            If tryCount > 4 OrElse statusBuffer(1) = &H43 Then
+            If tryCount > 4 OrElse statusBuffer(1) = ErrorResponse.NACK Then
                 Return False
             End If
             Threading.Thread.Sleep(20)
@@ -524,7 +519,7 @@ Public Class EvteRa
                 If read(currMsgCount, headerData, TIMEOUT) = False OrElse Now > wDeadline Then
                     Return False
                 End If
-            Loop Until BitConverter.GetBytes(currMsgCount)(2) = &HEB OrElse BitConverter.GetBytes(currMsgCount)(2) = &HEC
+            Loop Until BitConverter.GetBytes(currMsgCount)(2) = MessageIdentifier.MULTI_PACKET_DATA OrElse BitConverter.GetBytes(currMsgCount)(2) = MessageIdentifier.MULTI_PACKET_CONTROL
 
             If headerData(0) = &HFF AndAlso _
                headerData(1) = &H3 AndAlso _
@@ -634,7 +629,7 @@ Public Class EvteRa
                 ReadReturnID = ""
                 Return False
             End If
-        Loop Until byteBuffer(2) = &HD7
+        Loop Until byteBuffer(2) = MessageIdentifier.STANDARD_OBSATO_DM16
 
         dataBuffer = bufferData
         ReadReturnID = Convert.ToString(byteBuffer(2), 16)
@@ -657,9 +652,9 @@ Public Class EvteRa
         End If
         byteBuffer = BitConverter.GetBytes(responseByte)
         Select Case byteBuffer(2)
-            Case &HEB, &HEF
+            Case MessageIdentifier.MULTI_PACKET_DATA, MessageIdentifier.STANDARD_OBSATO_PROPRIETARY
                 dataBuffer = bufferData
-            Case &HEC
+            Case MessageIdentifier.MULTI_PACKET_CONTROL
                 If bufferData(0) = m_MessageType_RTS Then    'RTS
                     If ProcessMultiPacketMessage(bufferData) = False Then
                         Return False
@@ -814,8 +809,8 @@ Public Class EvteRa
         MESSAGE_ID_STANDARDDDBI = &H18D70000 + (m_Protocol.StartSourceAddress << 8) + m_Protocol.CanTool
         MESSAGE_ID_DDBI_ENTERMEMMORY = &H18D90000 + (m_Protocol.StartSourceAddress << 8) + m_Protocol.CanTool
         MESSAGE_ID_DispalyDDBI_ENTERMEMMORY = &H18FF0000 + (StartSourceAddress << 8) + m_Protocol.CanTool
-        MESSAGE_ID_DDBI_Display_AnalogIN = &H18FE0000 + (StartSourceAddress << 8) + &HC8
-        MESSAGE_ID_Diplay_Message = &H18FE0000 + (StartSourceAddress << 8) + &HC8
+        MESSAGE_ID_DDBI_Display_AnalogIN = &H18FE0000 + (StartSourceAddress << 8) + CLIENT_SOURCE_ADDRESS
+        MESSAGE_ID_Diplay_Message = &H18FE0000 + (StartSourceAddress << 8) + CLIENT_SOURCE_ADDRESS
         MESSAGE_ID_ADDRESS_CLAIM_Programmed = &H1CEEFF00 + m_Protocol.CanTool
         MESSAGE_ID_BootLoader1 = &H18EEFF00 + (m_ServerSourceAddress)
         MESSAGE_ID_BootLoader2 = &H18EAFF00 + (m_ServerSourceAddress)
@@ -829,7 +824,6 @@ Public Class EvteRa
     Public Function DirectDDBIWrite(ByVal HeaderData As String, ByVal Message As String) As Boolean
         Dim DM14Commanddata As Byte()
         Dim returnData As Byte()
-        Dim DM14Returnedstring As String
         Dim Messagelen As Integer
         Messagelen = Message.Count / 2
         ReDim DM14Commanddata(Messagelen - 1)
@@ -852,7 +846,6 @@ Public Class EvteRa
         Dim SerialString As String = String.Empty
 
         Dim tryCount As Integer = 0
-        Dim statusBuffer As Byte() = New Byte(7) {}
         Dim DM15Buffer As Byte() = New Byte(7) {}
 
         m_Protocol.ClearBuffer()
@@ -880,7 +873,7 @@ Public Class EvteRa
                 End If
             End If
             tryCount += 1
-            If tryCount > 2 OrElse DM15Buffer(1) = &H43 Then
+            If tryCount > 2 OrElse DM15Buffer(1) = ErrorResponse.NACK Then
                 Return False
             End If
         End While
@@ -892,7 +885,6 @@ Public Class EvteRa
         Dim SerialString As String = String.Empty
         Dim tryCount As Integer = 0
         Dim trycount2 As Byte = 0
-        Dim statusBuffer As Byte() = New Byte(7) {}
         Dim DM15Buffer As Byte() = New Byte(7) {}
         m_Protocol.ClearBuffer()
         While True
@@ -925,7 +917,7 @@ Public Class EvteRa
             End If
 
             tryCount += 1
-            If tryCount > 2 OrElse DM15Buffer(1) = &H43 Then
+            If tryCount > 2 OrElse DM15Buffer(1) = ErrorResponse.NACK Then
                 Return False
             End If
         End While
@@ -949,7 +941,7 @@ Partial Public Class EvteRa
 
         ' This is the DM15 byte 1 that WriteCommandDDBI_DM16 expects.
         DM15Returnedstring = "19"
-        DM16Commanddata(0) = Convert.ToString(MessageLength)
+        DM16Commanddata(0) = MessageLength
         DM16Commanddata(1) = Convert.ToInt32(Mid(Message, 1, 2), 16)
         DM16Commanddata(2) = Convert.ToInt32(Mid(Message, 3, 2), 16)
 
@@ -967,7 +959,6 @@ Partial Public Class EvteRa
 
     Private Function WriteCommandDDBI_DM16(ByVal commandData As Byte(), ByRef returnDataBuffer As Byte(), ByRef DM15Return As String) As Boolean
 
-        Dim SerialString As String = String.Empty
         Dim tryCount As Integer = 0
 
         Dim statusBuffer As Byte() = New Byte(7) {}
@@ -990,7 +981,7 @@ Partial Public Class EvteRa
             End If
 
             tryCount += 1
-            If tryCount > 2 OrElse statusBuffer(1) = &H43 Then
+            If tryCount > 2 OrElse statusBuffer(1) = ErrorResponse.NACK Then
                 Return False
             End If
             Threading.Thread.Sleep(commandData(0) * 6)
@@ -1003,9 +994,7 @@ Partial Public Class EvteRa
     ''' </summary>
     Public Function RequestAddressClaim() As Boolean
         Dim PGNbytes As Byte()
-        Dim binaryString2 As String
         Dim messageData(7) As Byte
-        Dim statusBuffer As Byte() = New Byte(7) {}
 
         PGNbytes = BitConverter.GetBytes(&HEE)
         messageData(0) = &H0
