@@ -9,17 +9,10 @@ Partial Public Class Form1
     Private tlt_tooltip As New ToolTip
 
     Private stopwatch As New Stopwatch
-    ''' <summary>
-    ''' Initializers run in declaration order, so TIME1 is still 0 and the stopwatch unstarted:
-    ''' stoptime starts at zero and ignores later TIME1 changes.
-    ''' </summary>
     Private stoptime As TimeSpan = stopwatch.Elapsed + TimeSpan.FromMinutes(TIME1)
 
     Private m_DeviceType As ProtocolInterface = ProtocolInterface.PCAN
     Private m_can As New EvteRa
-    ''' <summary>
-    ''' Bound 7 means eight bytes, one classic CAN frame's data.
-    ''' </summary>
     Private returnedData(7) As Byte
     Private bitlist(23) As Object
     Private splashbit(6) As Object
@@ -52,7 +45,6 @@ Partial Public Class Form1
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerNonUserCode()>
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-        ' Finally runs the base Dispose even if disposing components throws.
         Try
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()

@@ -75,10 +75,6 @@ Partial Public Class Form1
     Friend WithEvents nud_Thr2 As ExNumericUpDown
     Friend WithEvents nud_Thr1 As ExNumericUpDown
     Friend WithEvents tlp_WarningLights As TableLayoutPanel
-    ''' <summary>
-    ''' DoWork runs on a thread-pool thread, so it must not touch controls directly. ProgressChanged
-    ''' and RunWorkerCompleted come back on the UI thread only when the worker is started from it.
-    ''' </summary>
     Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
     Friend WithEvents lbl_WL_Thresholds As Label
     Friend WithEvents pnl_WL_Thresholds As Panel
@@ -93,17 +89,9 @@ Partial Public Class Form1
     Friend WithEvents tmr_LEDBlink As Timer
 
 #Region "Variable definitions"
-    ''' <summary>
-    ''' Stays Nothing until it is assigned, so indexing it before then throws a
-    ''' NullReferenceException.
-    ''' </summary>
     Private NUDArray As ExNumericUpDown()
     Private TIME1 As Integer
     Public m_ClientDestinationAddress As String
-    ''' <summary>
-    ''' A Const is copied into every assembly that reads it, so a changed value only reaches other
-    ''' assemblies once they are rebuilt.
-    ''' </summary>
     Public Const EOLT_TEST_RESPONSE As Integer = &H11
     Private returndatabuffer As String
     Private EPROMDATA As String
@@ -126,14 +114,7 @@ Partial Public Class Form1
 
 #End Region
 #Region "Constants"
-    ''' <summary>
-    ''' Ends in "V" with no trailing space, so any text added to it joins directly after the letter.
-    ''' </summary>
     Private Const sFormTitle = "GALVORIO Configuration Tool V"
-    ''' <summary>
-    ''' A Byte holds 0 to 255, so a counter of this type compared against this limit cannot go
-    ''' negative.
-    ''' </summary>
     Private Const bExitCountMax As Byte = 6
     Private Const ToolSourceAddress As Integer = 250
 

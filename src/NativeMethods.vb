@@ -3,14 +3,7 @@ Imports System.Text
 
 Friend Class NativeMethods
     Public Const HWND_BROADCAST As Integer = 65535
-    ''' <summary>
-    ''' Set once per instance in New, because the id is only known at run time.
-    ''' </summary>
     Public ReadOnly WM_SHOWME As Integer
-    ''' <summary>
-    ''' Callback for EnumChildWindows. Returning False stops the enumeration early, and the delegate
-    ''' must stay referenced until the call returns.
-    ''' </summary>
     Public Delegate Function EnumWindowsProc(ByVal hWnd As IntPtr, ByVal lParam As IntPtr) As Boolean
 
     <DllImport("user32", CharSet:=CharSet.Auto, SetLastError:=True)>
@@ -33,17 +26,10 @@ Friend Class NativeMethods
     Public Shared Function IsWindow(ByVal hwnd As IntPtr) As Boolean : End Function
     <DllImport("user32", CharSet:=CharSet.Ansi, SetLastError:=True)>
     Public Shared Function FindWindowExA(ByVal parentHandle As IntPtr, ByVal childAfter As IntPtr, ByVal lclassName As String, ByVal windowTitle As String) As IntPtr : End Function
-    ''' <summary>
-    ''' nMaxCount is the StringBuilder capacity including the terminating null. Longer titles are
-    ''' cut off.
-    ''' </summary>
     <DllImport("user32", CharSet:=CharSet.Auto, SetLastError:=True)>
     Public Shared Function GetWindowText(ByVal hWnd As IntPtr, ByVal lpString As StringBuilder, ByVal nMaxCount As Integer) As Integer : End Function
 
     Public Sub New()
-        ' RegisterWindowMessage returns the same id for the same string in every process on the
-        ' desktop, so programs registering "WM_SHOWME" can exchange this message. Zero means it
-        ' failed.
         WM_SHOWME = RegisterWindowMessage("WM_SHOWME")
     End Sub
 

@@ -149,9 +149,6 @@ Public Enum InputState
     NU = &H3
 End Enum
 
-''' <summary>
-''' Stored as Byte, so each value fits one data byte.
-''' </summary>
 Public Enum NvMemEraseType As Byte
     EraseHourmeter = &H0
     EraseCalibrations = &H1
