@@ -50,8 +50,8 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             For Each s As Series In Series
                 Dim pts As New List(Of PointF)
                 For Each p As DataPoint In s.Points
-                    pts.Add(New PointF(CSng(plot.Left + plot.Width * Scale(p.XValue, area.AxisX)),
-                                       CSng(plot.Bottom - plot.Height * Scale(p.YValues(0), area.AxisY))))
+                    pts.Add(New PointF(CSng(plot.Left + plot.Width * AxisFraction(p.XValue, area.AxisX)),
+                                       CSng(plot.Bottom - plot.Height * AxisFraction(p.YValues(0), area.AxisY))))
                 Next
                 If pts.Count > 1 Then
                     Using pen As New Pen(s.Color, s.BorderWidth)
@@ -64,7 +64,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             Next
         End Sub
 
-        Private Shared Function Scale(value As Double, axis As Axis) As Double
+        Private Shared Function AxisFraction(value As Double, axis As Axis) As Double
             If axis.Maximum = axis.Minimum Then Return 0
             Return (value - axis.Minimum) / (axis.Maximum - axis.Minimum)
         End Function
