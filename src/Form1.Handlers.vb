@@ -144,7 +144,8 @@ Partial Public Class Form1
             sRow = returndatabuffer
             Return True
         End If
-        ' As in WriteParameterList: the write request is repeated until the gauge answers it.
+        ' The write request is repeated until the reply parses as a nonzero hex value, six attempts
+        ' at most.
         Dim I As Byte = 0
         Do
             WriteDM14Message("15", sLow, sHigh, iArea, EOLT_TEST_RESPONSE)

@@ -82,22 +82,8 @@ Partial Public Class Form1
             WriteDataBuffer += SPNParameterList.SPNFlags.ToString("X4").Substring(2, 2)
             WriteDataBuffer += SPNParameterList.SPNFlags.ToString("X4").Substring(0, 2)
 
-            Dim I As Byte = 0
-
-
-            ' Repeats the DM14 request until the reply parses as a nonzero hex value, and returns
-            ' False once six attempts are reached. A reply that is not hex throws, and the Catch
-            ' returns False.
-            Do
-                WriteDM14Message("15", "7", "0", 1, EOLT_TEST_RESPONSE)
-                I += 1
-            Loop Until (Convert.ToUInt64(returndatabuffer, 16) <> 0) Or (I = 6)
-
-            If (I = 6) Then
-                Return False
-            End If
-
-            If Not WriteDM16Message(7, WriteDataBuffer, EOLT_TEST_RESPONSE) Then Return False
+            ' A reply that is not hex throws, and the Catch returns False.
+            If Not TransferRow(True, "7", "0", 1, "07" & WriteDataBuffer) Then Return False
 
 
             Threading.Thread.Sleep(5)
